@@ -147,8 +147,8 @@ Partial Public Class Haupt
         Dim objstreamreader As New StreamReader(Application.StartupPath & "\datenpfad.txt")
         Datei = objstreamreader.ReadLine
         objstreamreader.Close()
-        ' Or does not short-circuit, so Dir is called even when the line is empty.
-        If Dir(Datei) = "" Or Datei = "" Then
+        ' OrElse skips Dir when the line is empty.
+        If Datei = "" OrElse Dir(Datei) = "" Then
             DatenquelleLaden()
         Else
             DBPfad = Datei

@@ -109,8 +109,9 @@ Public Class Provisionen
         objDataAdapterA = New OleDbDataAdapter(sqlSelect, objConnection)
         objDataAdapterA.Fill(objDataSetA, "VERS_UNTERNEHMEN")
         objDataViewA = New DataView(objDataSetA.Tables("VERS_UNTERNEHMEN"))
-        AuswAnstalt.DataSource = objDataViewA
+        ' DisplayMember goes first: setting DataSource already fires SelectedIndexChanged.
         AuswAnstalt.DisplayMember = "VUBezeichnung"
+        AuswAnstalt.DataSource = objDataViewA
 
         ' The string is converted with the current culture; "31/12/" needs day-before-month order.
         BVon.Value = "1/1/" & Date.Now.Year

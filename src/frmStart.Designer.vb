@@ -112,7 +112,6 @@ Partial Class frmStart
         Me.Button4.TabIndex = 8
         Me.Button4.Text = "Import Intern"
         Me.Button4.UseVisualStyleBackColor = True
-        Me.Button4.Visible = False
         '
         'Button5
         '
@@ -123,7 +122,6 @@ Partial Class frmStart
         Me.Button5.TabIndex = 9
         Me.Button5.Text = "Schlüssel Import"
         Me.Button5.UseVisualStyleBackColor = True
-        Me.Button5.Visible = False
         '
         'Label2
         '

@@ -402,6 +402,7 @@ Public Class frmStart
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
                                                 rst.Fields("SacheID").Value = SacheID
                                                 rst.Fields("Element_Name").Value = Element_Name
+                                                PERSONENNR_Person = "EL-Objektdaten"
                                             Case "EL-Flaeche"
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
                                                 rst.Fields("SacheID").Value = SacheID

@@ -254,8 +254,8 @@ Public Class vertrag
 
         Dim strSql As String 'SQL instruction
 
-        ' Button3 reads column 9 by position, so the column order of BrowserVERS_Objekt decides
-        ' the value passed on.
+        ' Button3 reads column 6 (VOID) by position, so the column order of BrowserVERS_Objekt
+        ' decides the value passed on.
         strSql = "SELECT * FROM BrowserVERS_Objekt"
 
         objDataAdapterVObjekt = New OleDb.OleDbDataAdapter(strSql, objConnection)
@@ -361,7 +361,7 @@ L1:
 
         X.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
 
-        ESuche = VObjekt.CurrentRow.Cells(9).Value.ToString  ' element aufrufen
+        ESuche = VObjekt.CurrentRow.Cells(6).Value.ToString  ' element aufrufen
 
         X.Show() 'Formmm anzeigen 
 

@@ -1,0 +1,10 @@
+Namespace My
+
+    Partial Friend Class MyApplication
+
+        Protected Overrides Sub OnCreateMainForm()
+            Me.MainForm = Global.WindowsApplication1.Haupt
+        End Sub
+    End Class
+
+End Namespace
