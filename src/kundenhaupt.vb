@@ -49,7 +49,8 @@ Public Class Kundenhaupt
         LandesCd2.DataBindings.Add("Text", objDataView, "LandesCdN")
         PAC.DataBindings.Add("Text", objDataView, "PAC")
         GeschlechtCd.DataBindings.Add("Text", objDataView, "GeschlechtCd")
-        Gebdat.DataBindings.Add("Text", objDataView, "Gebdat")
+        ' The date goes in as the picker's long date ("D"), the text that Mono's DateTimePicker reads.
+        Gebdat.DataBindings.Add("Text", objDataView, "Gebdat", True, DataSourceUpdateMode.OnValidation, "", "D")
         FamilienstandCd.DataBindings.Add("Text", objDataView, "FamilienstandCd")
         Kurzname.DataBindings.Add("Text", objDataView, "Kurzname")
         SonstPersArtCd.DataBindings.Add("Text", objDataView, "SonstPersArtCd")
@@ -112,9 +113,11 @@ Public Class Kundenhaupt
 
     End Sub
 
-    Private Sub such2__RowHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles such2.RowHeaderMouseClick
+    Private Sub such2__RowHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles such2.RowHeaderMouseClick, such2.CellMouseClick
         ' Cells(2) is Personennr only because DatagridDatenquelleK selects Familienname, Vorname,
-        ' Personennr in that order. Changing that SELECT shifts this index.
+        ' Personennr in that order. Changing that SELECT shifts this index. Mono raises no
+        ' RowHeaderMouseClick, so a click on a cell of the row does the same; row -1 is the header.
+        If e.RowIndex < 0 Then Exit Sub
         Datenquelle(such2.CurrentRow.Cells(2).Value.ToString())
         ' This must follow Datenquelle. Personennr.Text shows the clicked customer only after the
         ' main view has been filtered to that row.
