@@ -200,41 +200,57 @@ Namespace Global.ADODB
             Geändert.Add(Index)
         End Sub
 
-        ''' <summary>As in Jet, the new record is stored at once, so that an AutoNumber holds its
-        ''' value right away; Update writes the fields, CancelUpdate takes it back.</summary>
+        ''' <summary>As in Jet, an AutoNumber takes its new value at once, and keeps it from others
+        ''' even if the record is cancelled; Update stores the new record.</summary>
         Public Sub AddNew()
             If Tabelle Is Nothing Then Throw New COMException("Current Recordset does not support updating.", &H800A0CB3)
             Update()
-            JetSql.Ausführen(cnn, "INSERT INTO [" & Tabelle & "] DEFAULT VALUES")
-            Dim ID As Long
-            Using cmd As SqliteCommand = JetSql.Befehl(cnn, "SELECT last_insert_rowid()")
-                ID = CLng(cmd.ExecuteScalar())
-            End Using
-            Using cmd As SqliteCommand = JetSql.Befehl(cnn, "SELECT * FROM [" & Tabelle & "] WHERE _rowid_ = ?", ID)
-                Using r As SqliteDataReader = cmd.ExecuteReader()
-                    r.Read()
-                    Dim Werte(r.FieldCount - 1) As Object
-                    r.GetValues(Werte)
-                    Zeilen.Add(Werte)
-                End Using
-            End Using
-            ZeilenIDs.Add(ID)
+            Dim Werte(Typen.Length - 1) As Object
+            For i As Integer = 0 To Werte.Length - 1
+                Werte(i) = DBNull.Value
+            Next
+            Zeilen.Add(Werte)
+            ZeilenIDs.Add(0)
             Position = Zeilen.Count - 1
             Neu = True
+            Dim Schlüssel As Object
+            Using cmd As SqliteCommand = JetSql.Befehl(cnn, "SELECT name FROM pragma_table_info(?) WHERE pk = 1 AND type = 'INTEGER'", Tabelle)
+                Schlüssel = cmd.ExecuteScalar()
+            End Using
+            If Schlüssel IsNot Nothing Then
+                Dim Nummer As Long
+                Using cmd As SqliteCommand = JetSql.Befehl(cnn, "SELECT MAX(IFNULL((SELECT MAX(seq) FROM sqlite_sequence WHERE name = ?), 0), IFNULL((SELECT MAX(_rowid_) FROM [" & Tabelle & "]), 0)) + 1", Tabelle)
+                    Nummer = CLng(cmd.ExecuteScalar())
+                End Using
+                JetSql.Ausführen(cnn, "DELETE FROM sqlite_sequence WHERE name = ?", Tabelle)
+                JetSql.Ausführen(cnn, "INSERT INTO sqlite_sequence (name, seq) VALUES (?, ?)", Tabelle, Nummer)
+                Setzen(Spalten(CStr(Schlüssel)), Nummer)
+            End If
         End Sub
 
         Public Sub Update()
-            If Geändert.Count > 0 Then
+            If Neu OrElse Geändert.Count > 0 Then
                 Dim Namen As New List(Of String)
                 Dim Werte As New List(Of Object)
                 For Each Eintrag As KeyValuePair(Of String, Integer) In Spalten
                     If Geändert.Contains(Eintrag.Value) Then
-                        Namen.Add("[" & Eintrag.Key & "] = ?")
+                        Namen.Add("[" & Eintrag.Key & "]")
                         Werte.Add(Zeilen(Position)(Eintrag.Value))
                     End If
                 Next
-                Werte.Add(ZeilenIDs(Position))
-                JetSql.Ausführen(cnn, "UPDATE [" & Tabelle & "] SET " & String.Join(", ", Namen) & " WHERE _rowid_ = ?", Werte.ToArray())
+                If Not Neu Then
+                    Werte.Add(ZeilenIDs(Position))
+                    JetSql.Ausführen(cnn, "UPDATE [" & Tabelle & "] SET " & String.Join(" = ?, ", Namen) & " = ? WHERE _rowid_ = ?", Werte.ToArray())
+                ElseIf Namen.Count = 0 Then
+                    JetSql.Ausführen(cnn, "INSERT INTO [" & Tabelle & "] DEFAULT VALUES")
+                Else
+                    JetSql.Ausführen(cnn, "INSERT INTO [" & Tabelle & "] (" & String.Join(", ", Namen) & ") VALUES (" & String.Join(", ", Namen.Select(Function(n) "?")) & ")", Werte.ToArray())
+                End If
+                If Neu Then
+                    Using cmd As SqliteCommand = JetSql.Befehl(cnn, "SELECT last_insert_rowid()")
+                        ZeilenIDs(Position) = CLng(cmd.ExecuteScalar())
+                    End Using
+                End If
             End If
             Geändert.Clear()
             Original = Nothing
@@ -243,7 +259,6 @@ Namespace Global.ADODB
 
         Public Sub CancelUpdate()
             If Neu Then
-                JetSql.Ausführen(cnn, "DELETE FROM [" & Tabelle & "] WHERE _rowid_ = ?", ZeilenIDs(Position))
                 Zeilen.RemoveAt(Position)
                 ZeilenIDs.RemoveAt(Position)
                 Position = 0

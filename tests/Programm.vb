@@ -75,11 +75,17 @@ Friend Module Programm
     End Function
 
     Public Function Werte(ByVal sSQL As String) As String()
-        Return Abfrage(sSQL).Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) Convert.ToString(v)))).ToArray()
+        Return Abfrage(sSQL).Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray.Select(AddressOf Text))).ToArray()
     End Function
 
     Public Function Spalte(ByVal Gitter As DataGridView, ByVal Name As String) As String()
-        Return Gitter.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) Convert.ToString(r.Cells(Name).Value)).ToArray()
+        Return Gitter.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) Text(r.Cells(Name).Value)).ToArray()
+    End Function
+
+    ' A value as the assertions write it: dates as yyyy-MM-dd, numbers with a point.
+    Public Function Text(ByVal Wert As Object) As String
+        If TypeOf Wert Is Date Then Return CDate(Wert).ToString("yyyy-MM-dd")
+        Return Convert.ToString(Wert, Globalization.CultureInfo.InvariantCulture)
     End Function
 
 End Module
