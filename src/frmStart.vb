@@ -898,6 +898,8 @@ OnError:
         Dim sr As New StreamReader(Application.StartupPath & "\datenpfad.txt")
         Dim pfad As String
         pfad = sr.ReadLine
+        ' Closed at once: Haupt writes datenpfad.txt when no valid path is in it.
+        sr.Close()
         DB.Text = pfad
         PR.Text = Application.StartupPath
 
