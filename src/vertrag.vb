@@ -88,8 +88,10 @@ Public Class vertrag
         GueltigBeg.DataBindings.Add("Text", objDataView, "GueltigBeg")
         AendGrundCd.DataBindings.Add("Text", objDataView, "AendGrundCd")
         AendGrundbez.DataBindings.Add("Text", objDataView, "AendGrundbez")
-        PraemieNtoVtg.DataBindings.Add("Text", objDataView, "PraemieNtoVtg")
-        PraemieBtoVtg.DataBindings.Add("Text", objDataView, "PraemieBtoVtg")
+        ' The amounts are only shown: Mono can't read an empty box back into a Double, and that
+        ' failed check would keep the window from closing.
+        PraemieNtoVtg.DataBindings.Add("Text", objDataView, "PraemieNtoVtg", False, DataSourceUpdateMode.Never)
+        PraemieBtoVtg.DataBindings.Add("Text", objDataView, "PraemieBtoVtg", False, DataSourceUpdateMode.Never)
         WaehrungsCd.DataBindings.Add("Text", objDataView, "WaehrungsCd")
 
         VBMDatumVon.DataBindings.Add("Text", objDataView, "VBMDatumVon")

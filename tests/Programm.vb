@@ -20,9 +20,11 @@ Friend Module Programm
         End Get
     End Property
 
-    Public Function Starten() As Haupt
-        Datenbank = Path.Combine(Path.GetTempPath(), "omds-" & Guid.NewGuid().ToString("N") & ".mdb")
-        File.WriteAllText(Datenbank, "")
+    Public Function Starten(Optional ByVal NeueDatenbank As Boolean = True) As Haupt
+        If NeueDatenbank Then
+            Datenbank = Path.Combine(Path.GetTempPath(), "omds-" & Guid.NewGuid().ToString("N") & ".mdb")
+            File.WriteAllText(Datenbank, "")
+        End If
         File.WriteAllText(Datenpfad, Datenbank)
         Dim h As Haupt = Global.WindowsApplication1.My.MyProject.Forms.Haupt
         h.Show()
@@ -53,14 +55,26 @@ Friend Module Programm
     End Function
 
     Public Function Fenster(Of T As Form)() As T
-        Return Global.WindowsApplication1.My.MyProject.Forms.Haupt.MdiChildren.OfType(Of T)().Last()
+        Return Global.WindowsApplication1.My.MyProject.Forms.Haupt.MdiChildren.OfType(Of T)().Last(Function(f) f.Visible)
     End Function
+
+    ' A click on a cell of the row, as Mono raises it: the row becomes current, then
+    ' CellMouseClick follows.
+    Public Sub Klicken(ByVal Gitter As DataGridView, ByVal Zeile As Integer)
+        Gitter.CurrentCell = Gitter.Rows(Zeile).Cells(0)
+        GetType(DataGridView).GetMethod("OnCellMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Gitter, {New DataGridViewCellMouseEventArgs(0, Zeile, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))})
+    End Sub
+
+    Public Sub Wählen(ByVal Gitter As DataGridView, ByVal Zeile As Integer)
+        Gitter.CurrentCell = Gitter.Rows(Zeile).Cells(0)
+    End Sub
 
     Public Sub Beenden()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             f.Close()
         Next
         File.Delete(Datenpfad)
+        Assert.Empty(Application.OpenForms)
     End Sub
 
     Public Function Abfrage(ByVal sSQL As String) As DataTable

@@ -20,5 +20,24 @@ Public Class StartTests
         Dim Tabellen As String() = Werte("SELECT name FROM sqlite_master WHERE type IN ('table', 'view') AND name <> 'sqlite_sequence' ORDER BY name")
         Assert.Equal(55, Tabellen.Length)
         Assert.Contains("querVerträge", Tabellen)
+        ' A second start changes nothing: the tables keep their rows.
+        Abfrage("INSERT INTO VERS_UNTERNEHMEN (VUNr, VUBezeichnung) VALUES ('040', 'Alpen')")
+        h.Close()
+        Starten(NeueDatenbank:=False)
+        Assert.Equal(Tabellen, Werte("SELECT name FROM sqlite_master WHERE type IN ('table', 'view') AND name <> 'sqlite_sequence' ORDER BY name"))
+        Assert.Equal({"040|Alpen"}, Werte("SELECT * FROM VERS_UNTERNEHMEN"))
+    End Sub
+
+    <Fact>
+    Public Sub Start_OhneDatenpfad_FragtNachDerDatenbank()
+        Datenbank = Path.Combine(Path.GetTempPath(), "omds-" & Guid.NewGuid().ToString("N") & ".mdb")
+        File.WriteAllText(Datenbank, "")
+        File.WriteAllText(Datenpfad, "")
+        Using d As New Dialoge(Datenbank)
+            Global.WindowsApplication1.My.MyProject.Forms.Haupt.Show()
+            Assert.StartsWith("Achtung, sie haben keinen gültigen Pfad zur Datenquelle angegeben", d.Meldungen.Single())
+        End Using
+        Assert.Equal(Datenbank, File.ReadAllText(Datenpfad))
+        Assert.Contains("BrowserVertrag", Werte("SELECT name FROM sqlite_master"))
     End Sub
 End Class
