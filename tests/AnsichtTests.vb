@@ -1,11 +1,7 @@
 Imports WindowsApplication1
 
 Public Class AnsichtTests
-    Implements IDisposable
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Beenden()
-    End Sub
+    Inherits Programmtest
 
     <Fact>
     Public Sub Kundenverwaltung_ZeigtKundenUndIhreVertraege()

@@ -151,3 +151,12 @@ Friend Class Dialoge
         Uhr.Dispose()
     End Sub
 End Class
+
+''' <summary>Closes the program after each test.</summary>
+Public MustInherit Class Programmtest
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Beenden()
+    End Sub
+End Class

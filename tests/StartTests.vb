@@ -2,11 +2,7 @@ Imports System.IO
 Imports WindowsApplication1
 
 Public Class StartTests
-    Implements IDisposable
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Beenden()
-    End Sub
+    Inherits Programmtest
 
     <Fact>
     Public Sub Start_ZeigtStartformularUndLegtDieTabellenAn()

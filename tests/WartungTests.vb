@@ -2,11 +2,7 @@ Imports System.IO
 Imports WindowsApplication1
 
 Public Class WartungTests
-    Implements IDisposable
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Beenden()
-    End Sub
+    Inherits Programmtest
 
     <Fact>
     Public Sub FilterProvisionen_GrenztNachAnstaltDatumUndPolizzeEin()
