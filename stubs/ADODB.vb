@@ -10,18 +10,12 @@ Namespace Global.ADODB
 
     Public Enum CursorTypeEnum
         adOpenUnspecified = -1
-        adOpenForwardOnly = 0
-        adOpenKeyset = 1
-        adOpenDynamic = 2
         adOpenStatic = 3
     End Enum
 
     Public Enum LockTypeEnum
         adLockUnspecified = -1
-        adLockReadOnly = 1
-        adLockPessimistic = 2
         adLockOptimistic = 3
-        adLockBatchOptimistic = 4
     End Enum
 
     Public Enum DataTypeEnum
@@ -52,7 +46,6 @@ Namespace Global.ADODB
     End Class
 
     Public Class Parameter
-        Public Name As String
         Public Value As Object
     End Class
 
@@ -70,7 +63,7 @@ Namespace Global.ADODB
         Public ReadOnly Parameters As New Parameters
 
         Public Function CreateParameter(ByVal Name As String, ByVal Type As DataTypeEnum, ByVal Direction As ParameterDirectionEnum, ByVal Size As Integer, ByVal Value As Object) As Parameter
-            Return New Parameter With {.Name = Name, .Value = Value}
+            Return New Parameter With {.Value = Value}
         End Function
     End Class
 
