@@ -94,7 +94,8 @@ Public Class AnsichtTests
         Assert.Equal({"W"}, Spalte(w.VSache, "VersSacheCd"))
         Assert.Equal({"Fonds Donau"}, Spalte(w.VFonds, "Bezeichnung"))
         Assert.Equal({"Portfolio Alpen"}, Spalte(w.VPortfolio, "Bezeichnung"))
-        Assert.Equal({"BJ|1985"}, {String.Join("|", Elemente(w.Button6, "ObjektdatenCd").Concat(Spalte(Fenster(Of FormVElement)().Element, "Wert")))})
+        Assert.Equal({"BJ"}, Elemente(w.Button6, "ObjektdatenCd"))
+        Assert.Equal({"1985"}, Spalte(Fenster(Of FormVElement)().Element, "Wert"))
     End Sub
 
     <Fact>
