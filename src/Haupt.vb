@@ -125,6 +125,8 @@ Partial Public Class Haupt
         ' DBPfad must be set before the application path and the Jet connection string are built
         ' from it.
         DatenquellePrüfen()
+        ' Cancelled, the dialog has ended the program and left DBPfad empty.
+        If DBPfad = "" Then Exit Sub
         AppPath = DBPfad
         DBConnection = "Provider=Microsoft.jet.oledb.4.0;Data Source = " & DBPfad
 
@@ -178,6 +180,7 @@ Partial Public Class Haupt
             objstreamwriter.Write(STR)
             objstreamwriter.Close()
         Else
+            objstreamwriter.Close()
             MsgBox("Vorgang abgebrochen, Sie haben keine gültige Datenbank gewählt, Programm wird beendet!", MsgBoxStyle.Critical)
             Application.Exit()
         End If

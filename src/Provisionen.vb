@@ -131,23 +131,26 @@ Public Class Provisionen
 
         DBCon.Open(DBConnection)
 
-        If AuswAnstalt.Text <> "***** alle *****" Then
-            Dim sqlA As String
-            sqlA = "SELECT VUNr FROM VERS_UNTERNEHMEN WHERE VUBezeichnung" _
-                            & " = ?"
-            Dim cmdA As New ADODB.Command()
-            cmdA.ActiveConnection = DBCon
-            cmdA.CommandText = sqlA
-            cmdA.Parameters.Append(cmdA.CreateParameter("VUBezeichnung", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, AuswAnstalt.Text))
-            objRecordset.Open(cmdA, , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-            ' kritAnstalt holds either the VUNr of the chosen name or the "***** alle *****"
-            ' marker that Aktualisieren checks.
-            kritAnstalt = objRecordset.Fields("VuNr").Value
-            objRecordset.Close()
+        Try
+            If AuswAnstalt.Text <> "***** alle *****" Then
+                Dim sqlA As String
+                sqlA = "SELECT VUNr FROM VERS_UNTERNEHMEN WHERE VUBezeichnung" _
+                                & " = ?"
+                Dim cmdA As New ADODB.Command()
+                cmdA.ActiveConnection = DBCon
+                cmdA.CommandText = sqlA
+                cmdA.Parameters.Append(cmdA.CreateParameter("VUBezeichnung", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, AuswAnstalt.Text))
+                objRecordset.Open(cmdA, , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+                ' kritAnstalt holds either the VUNr of the chosen name or the "***** alle *****"
+                ' marker that Aktualisieren checks.
+                kritAnstalt = objRecordset.Fields("VuNr").Value
+                objRecordset.Close()
+            Else
+                kritAnstalt = "***** alle *****"
+            End If
+        Finally
             DBCon.Close()
-        Else
-            kritAnstalt = "***** alle *****"
-        End If
+        End Try
         Aktualisieren()
     End Sub
 

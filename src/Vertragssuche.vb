@@ -61,6 +61,7 @@ Public Class Vertragssuche
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        If Vertragsliste.CurrentRow Is Nothing Then Exit Sub
         Dim frmKunde As New Kundenhaupt
         Dim frmHaupt As New Haupt
         frmKunde.MdiParent = Haupt
@@ -73,6 +74,7 @@ Public Class Vertragssuche
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        If Vertragsliste.CurrentRow Is Nothing Then Exit Sub
         Dim frmKunde As New vertrag
         Dim frmHaupt As New Haupt
         frmKunde.MdiParent = Haupt

@@ -23,11 +23,11 @@ Public Class frmStart
                 .Filter = "Alle Dateien (*.*)|*.*"
                 .FilterIndex = 1
                 .Title = "Datenquelle Öffnen"
+                .FileName = "OpenFileDialog1"
                 .ShowDialog()
                 OMDS_File = .FileName
             End With
-            If OMDS_File <> "OpenFileDialog1" Then
-                OMDSImport(OMDS_File)
+            If OMDS_File <> "OpenFileDialog1" AndAlso OMDSImport(OMDS_File) Then
                 Anfügen1()
                 Anfügen2()
                 schlüsselakt()
@@ -57,6 +57,7 @@ Public Class frmStart
         Dim Kill As Boolean
         Dim NeueTabelle As Boolean
         On Error GoTo OnError
+        OMDSImport = True
         'Verbindung aufbauen zu xml 
         'Connection öffnen
         cnn.Open(DBConnection)
@@ -100,7 +101,7 @@ Public Class frmStart
                         'BOV Daten überprüfen
                         If r.Name = "VERS_UNTERNEHMEN" Then
                             MsgBox("Achtung, in Ihrem Datensatz sind Stammdaten enthalten, diese werden nicht aktualisiert. Sollten noch weitere Daten enthalten sein werden diese nicht mehr importiert. Kontaktieren sie den Support!", MsgBoxStyle.Information, "Daten eventuell nicht vollständig importiert!")
-                            Exit Function
+                            GoTo Ende
                         Else
                             If fctLeft(r.Name, 2) <> "EL" Then
                                 sSQL = "SELECT * FROM [" & r.Name & "]"
@@ -431,10 +432,12 @@ Public Class frmStart
             End Select
         Loop
 
+Ende:
+        On Error Resume Next
+        rst.Close()
         r.Close()
         r = Nothing
         cnn.Close()
-Ende:
         Exit Function
 
         'Fehlerrecovery
@@ -442,6 +445,7 @@ OnError:
         MsgBox(Err.Number & " " & Err.Description)
         Kill = True
         If MsgBox("Wollen Sie den Import abbrechen?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Import beenden?") = MsgBoxResult.Yes Then
+            OMDSImport = False
             Resume Ende
         End If
         Resume Next
@@ -788,6 +792,7 @@ OnError:
                 .Filter = "Alle Dateien (*.*)|*.*"
                 .FilterIndex = 1
                 .Title = "Datenquelle Öffnen"
+                .FileName = "OpenFileDialog1"
                 .ShowDialog()
                 OMDS_File = .FileName
             End With
@@ -864,6 +869,7 @@ OnError:
         cnn.Execute("UPDATE BrowserPROVISION SET BrowserPROVISION.ProvArtCd = 'Einmal' WHERE BrowserPROVISION.ProvArtCd = 'E'")
 
         cnn.Execute("UPDATE BrowserPROVISION SET BrowserPROVISION.ProvArtCd = 'Sonstige' WHERE BrowserPROVISION.ProvArtCd = '99'")
+        cnn.Close()
     End Sub
 
     Private Sub Button6_Click(sender As Object, e As EventArgs)

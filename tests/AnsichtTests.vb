@@ -46,6 +46,12 @@ Public Class AnsichtTests
         Assert.Equal("Huber", Fenster(Of Kundenhaupt)().Familienname.Text)
         s.Button2.PerformClick()
         Assert.Equal({"1002", "Storniert"}, {Fenster(Of vertrag)().Polizzennr.Text, Fenster(Of vertrag)().VtgStatusCd.Text})
+        ' With no contract found, neither button opens a window.
+        s.AuswPolizzennummer.Text = "9"
+        Dim Anzahl As Integer = s.MdiParent.MdiChildren.Length
+        s.Button1.PerformClick()
+        s.Button2.PerformClick()
+        Assert.Equal(Anzahl, s.MdiParent.MdiChildren.Length)
     End Sub
 
     Private Function Vertrag(ByVal Polizzennr As String) As vertrag

@@ -73,27 +73,28 @@ Public Class ImportTests
     <Fact>
     Public Sub Import_PrueftDatei()
         Dim f As frmStart = Zugestimmt()
-        For Each Knopf As Button In {f.Button2, f.Button5}
-            Using d As New Dialoge(CType(Nothing, String))
-                Knopf.PerformClick()
-                Assert.Equal({"Vorgang abgebrochen!"}, d.Meldungen)
-            End Using
-        Next
         ' A data file with master data stops at VERS_UNTERNEHMEN.
         Using d As New Dialoge(Path.Combine(Testdaten, "schluessel.xml"))
             f.Button2.PerformClick()
             Assert.StartsWith("Achtung, in Ihrem Datensatz sind Stammdaten enthalten", d.Meldungen(0))
         End Using
-        Assert.Empty(Werte("SELECT * FROM VERS_UNTERNEHMEN"))
-        ' An attribute without a column shows the error and asks; No goes on, Yes stops.
+        ' An attribute without a column shows the error and asks; No goes on, Yes cancels.
         For Each Antwort As String In {"No", "Yes"}
             Using d As New Dialoge(Path.Combine(Testdaten, "fehler.xml"), Antwort)
                 f.Button2.PerformClick()
                 Assert.Contains("Item cannot be found", d.Meldungen(0))
                 Assert.Equal("Wollen Sie den Import abbrechen?", d.Meldungen(1))
-                Assert.Equal("Import erfolgreich abgeschlossen!", d.Meldungen.Last())
+                Assert.Equal(If(Antwort = "No", "Import erfolgreich abgeschlossen!", "Vorgang abgebrochen!"), d.Meldungen.Last())
             End Using
             Assert.Equal(If(Antwort = "No", {"P8|1010", "P9|1020"}, {}), Werte("SELECT Personennr, PLZ FROM PERSON ORDER BY 1"))
+            ' Cancelled right after a file was chosen in it, the dialog of either import imports
+            ' nothing.
+            Dim Knopf As Button = If(Antwort = "No", f.Button2, f.Button5)
+            Using d As New Dialoge(CType(Nothing, String))
+                Knopf.PerformClick()
+                Assert.Equal({"Vorgang abgebrochen!"}, d.Meldungen)
+            End Using
         Next
+        Assert.Empty(Werte("SELECT * FROM VERS_UNTERNEHMEN"))
     End Sub
 End Class

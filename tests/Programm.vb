@@ -74,7 +74,8 @@ Friend Module Programm
             f.Close()
         Next
         File.Delete(Datenpfad)
-        Assert.Empty(Application.OpenForms)
+        ' Mono keeps a form that Application.Exit disposed during its Load in OpenForms.
+        Assert.Empty(Application.OpenForms.Cast(Of Form)().Where(Function(f) Not f.IsDisposed))
     End Sub
 
     Public Function Abfrage(ByVal sSQL As String) As DataTable

@@ -35,5 +35,26 @@ Public Class StartTests
         End Using
         Assert.Equal(Datenbank, File.ReadAllText(Datenpfad))
         Assert.Contains("BrowserVertrag", Werte("SELECT name FROM sqlite_master"))
+        ' Cancelled, the dialog ends the program before anything is opened. Application.Exit ends
+        ' the next dialog, so this runs as OMDSBrowserBeenden_SchliesstDasProgramm does.
+        Beenden()
+        File.WriteAllText(Datenpfad, "")
+        DBPfad = Nothing
+        Dim Meldungen As List(Of String) = Nothing
+        Dim Fehler As Exception = Nothing
+        Dim Melden As Threading.ThreadExceptionEventHandler = Sub(s, e) Fehler = e.Exception
+        AddHandler Application.ThreadException, Melden
+        Dim t As New Threading.Thread(Sub()
+                                          Using d As New Dialoge(CType(Nothing, String))
+                                              Meldungen = d.Meldungen
+                                              Global.WindowsApplication1.My.MyProject.Forms.Haupt.Show()
+                                          End Using
+                                      End Sub)
+        t.Start()
+        t.Join()
+        Application.DoEvents()
+        RemoveHandler Application.ThreadException, Melden
+        Assert.StartsWith("Vorgang abgebrochen, Sie haben keine gültige Datenbank gewählt", Meldungen.Last())
+        Assert.Null(Fehler)
     End Sub
 End Class
