@@ -201,7 +201,6 @@ Public Class FormVElement
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim tb As New FormVElement
-        Dim fEnde As New Haupt
 
 
         ' Any error, such as no current row in the grid, shows its number and description and

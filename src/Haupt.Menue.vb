@@ -7,7 +7,6 @@ Partial Public Class Haupt
     ''' </summary>
     Private Sub FilterProvisionenToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles FilterProvisionenToolStripMenuItem.Click
         Dim f As New Provisionen
-        Dim h As New Haupt
         If Lizenz = True Then
             ' Setting MdiParent before Show makes the form open inside this window.
             f.MdiParent = Me
@@ -19,7 +18,6 @@ Partial Public Class Haupt
 
     Private Sub VertragssucheToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles VertragssucheToolStripMenuItem.Click
         Dim f As New Vertragssuche
-        Dim h As New Haupt
         If Lizenz = True Then
             f.MdiParent = Me
             f.Show()

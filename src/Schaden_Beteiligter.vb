@@ -41,7 +41,6 @@ Public Class Schaden_Beteiligter
         ' With no current row, nothing opens.
         If Element.CurrentRow Is Nothing Then Exit Sub
         Dim m_Form As New FormVElement
-        Dim m_Haupt As New Haupt
 
 
         ElementQuelle = "GESCHAEDIGTES_OBJEKT"
@@ -56,7 +55,6 @@ Public Class Schaden_Beteiligter
     Private Sub Zahlungen_Click(sender As Object, e As EventArgs) Handles Zahlungen.Click
         If Element.CurrentRow Is Nothing Then Exit Sub
         Dim m_Form As New FormVElement
-        Dim m_Haupt As New Haupt
 
 
         ElementQuelle = "ZAHLUNG"

@@ -63,7 +63,6 @@ Public Class Vertragssuche
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If Vertragsliste.CurrentRow Is Nothing Then Exit Sub
         Dim frmKunde As New Kundenhaupt
-        Dim frmHaupt As New Haupt
         frmKunde.MdiParent = Haupt
 
         ' Cell indexes follow the SELECT column order: 14 is Personennr, 1 is ID and 2 is
@@ -76,7 +75,6 @@ Public Class Vertragssuche
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         If Vertragsliste.CurrentRow Is Nothing Then Exit Sub
         Dim frmKunde As New vertrag
-        Dim frmHaupt As New Haupt
         frmKunde.MdiParent = Haupt
 
         VSuche = CLng(Vertragsliste.CurrentRow.Cells(1).Value.ToString)

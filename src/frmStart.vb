@@ -5,7 +5,6 @@ Public Class frmStart
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim KM As New Kundenhaupt
-        Dim H As New Haupt
         If Lizenzvertrag.Checked = True Then
             KM.MdiParent = Haupt
             KM.Show()

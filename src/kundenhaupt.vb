@@ -132,7 +132,6 @@ Public Class Kundenhaupt
 
     Private Sub VertragDetail_Click(sender As Object, e As EventArgs) Handles VertragDetail.Click
         Dim frm As New vertrag
-        Dim frm2 As New Haupt
         ' With no row selected, CurrentRow is Nothing. The error jumps to L1 and is shown in a
         ' message box, and the detail form is not shown.
         On Error GoTo L1

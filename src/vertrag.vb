@@ -309,7 +309,6 @@ Public Class vertrag
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 
         Dim X As New FormVElement 'Form declarieren
-        Dim Y As New Haupt
 
         ' An error anywhere below, such as a grid with no current row, shows its number and text
         ' and leaves without opening the window. ElementQuelle is set before the cell is read, so
@@ -334,7 +333,6 @@ L1:
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Dim X As New FormVElement 'Form declarieren
-        Dim Y As New Haupt
 
         On Error GoTo L1
 
@@ -355,7 +353,6 @@ L1:
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         Dim X As New FormVElement 'Form declarieren
-        Dim Y As New Haupt
 
         On Error GoTo L1
 
@@ -375,7 +372,6 @@ L1:
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Dim X As New FormVElement 'Form declarieren
-        Dim Y As New Haupt
 
         On Error GoTo L1
 
@@ -395,7 +391,6 @@ L1:
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Dim X As New FormVElement 'Form declarieren
-        Dim Y As New Haupt
 
         On Error GoTo L1
 
@@ -415,7 +410,6 @@ L1:
 
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
         Dim X As New Schaden_Beteiligter 'Form declarieren
-        Dim Y As New Haupt
 
         On Error GoTo L1
 
@@ -437,7 +431,6 @@ L1:
     Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
 
         Dim X As New FormVElement 'Form declarieren
-        Dim Y As New Haupt
 
         On Error GoTo L1
 
@@ -459,7 +452,6 @@ L1:
     Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
 
         Dim X As New FormVElement 'Form declarieren
-        Dim Y As New Haupt
 
         On Error GoTo L1
 
@@ -480,7 +472,6 @@ L1:
 
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         Dim X As New FormVElement 'Form declarieren
-        Dim Y As New Haupt
 
         On Error GoTo L1
 
