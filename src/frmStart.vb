@@ -114,7 +114,7 @@ Public Class frmStart
                                 If NeueTabelle = True Then
                                     rst.Close()
                                 End If
-                                rst.Open(sSQL, DBConnection, 3, 3)
+                                rst.Open(sSQL, DBConnection, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                                 rst.AddNew()
                             End If
                             ' --> Durchlaufen
@@ -476,7 +476,7 @@ OnError:
                         sSQL_Bezeichnung = "SELECT * FROM " & r.Name
                         Bezeichnung = r.Name
                         'Tabelle öffnen
-                        rst.Open(sSQL_Bezeichnung, DBConnection, 3, 3)
+                        rst.Open(sSQL_Bezeichnung, DBConnection, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                         If r.AttributeCount > 0 Then
                             rst.AddNew()
                             'Attribut emulieren
@@ -535,7 +535,7 @@ OnError:
 
         'Sonstige Personen auf Apostroph prüfen
         sSQLReplace = "SELECT * FROM SONSTIGE_PERSON"
-        rst.Open(sSQLReplace, DBConnection, 3, 3)
+        rst.Open(sSQLReplace, DBConnection, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Do Until rst.EOF
             SS1 = rst.Fields("Name").Value
             SS2 = Replace(SS1, "'", "")
@@ -546,7 +546,7 @@ OnError:
 
         'Vers_KFZ
         sSQLReplace = "SELECT * FROM VERS_KFZ"
-        rst.Open(sSQLReplace, DBConnection, 3, 3)
+        rst.Open(sSQLReplace, DBConnection, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Do Until rst.EOF
 
             If IsDBNull(rst.Fields("Leistung").Value) = False Then rst.Fields("Leistung").Value = Replace(rst.Fields("Leistung").Value, ".", ",")
@@ -609,7 +609,7 @@ OnError:
 
         'BrowserPerson mit Personendaten füllen
         sSQLImport = "SELECT DISTINCT * FROM ImportPerson"
-        rst.Open(sSQLImport, DBConnection, 3, 3)
+        rst.Open(sSQLImport, DBConnection, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
         'BrowserVertrag füllen
 
@@ -629,7 +629,7 @@ OnError:
                 SS1 = SS1 & " AND Gebdat IS Null"
             End If
             sSQLVorhanden = "Select DISTINCT * FROM BrowserPerson WHERE " & SS1
-            rst2.Open(sSQLVorhanden, DBConnection, 3, 3)
+            rst2.Open(sSQLVorhanden, DBConnection, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
             Personennr = rst.Fields("Personennr").Value
 
