@@ -48,10 +48,10 @@ Public Class frmStart
         Dim OMDS As Integer = 1 'Zum Testen dieses Programms deklarieren wir OMDS als Integer
         Dim cnn As New Connection
         Dim rst As New Recordset
-        Dim sSQL, Element_Name, VUNr, PERSONENNR, POLIZZENNR, Element_Nr, ELEMENTE_Name, SchlID, SCHADENNR, BETLFNR As String
-        Dim PERSONENNR_Person As String
+        Dim sSQL, Element_Name, VUNr, PERSONENNR, POLIZZENNR, OBJLFNR, SPARTENCD, SPARTENERWEITERUNG, SCHADENNR, BETLFNR As String
+        Dim HERKUNFT As String
         Dim PRIMARYKEY, SpID, VOID, RisID, RISIKOLFNR As Integer
-        Dim RID, SCHID, VID, SacheID, MAID, VFID As Long
+        Dim SCHID, SCHBID, VID, SacheID, MAID, VFID As Long
         Dim Neu As Boolean
         Dim Kill As Boolean
         Dim NeueTabelle As Boolean
@@ -129,12 +129,12 @@ Public Class frmStart
                                         Case "Polizzennr"
                                             POLIZZENNR = r.Value
                                         Case "ObjLfnr"
-                                            Element_Nr = r.Value
+                                            OBJLFNR = r.Value
                                             'Wenn häufiger auftretendes Listenelement deklarieren, haben natürlich alle die selbe nummer?
                                         Case "SpartenCd"
-                                            ELEMENTE_Name = r.Value
+                                            SPARTENCD = r.Value
                                         Case "SpartenErweiterung"
-                                            SchlID = r.Value
+                                            SPARTENERWEITERUNG = r.Value
                                         Case "Schadennr"
                                             SCHADENNR = r.Value
                                         Case "BetLfnr"
@@ -151,16 +151,16 @@ Public Class frmStart
                                             Case "KLAUSEL"
                                                 rst.Fields("VUNr").Value = VUNr
                                             Case "PERSON"
-                                                PERSONENNR_Person = "PERSON"
+                                                HERKUNFT = "PERSON"
                                             Case "NATUERLICHE_PERSON"
                                                 rst.Fields("Personennr").Value = PERSONENNR
-                                                PERSONENNR_Person = "NATUERLICHE_PERSON"
+                                                HERKUNFT = "NATUERLICHE_PERSON"
                                             Case "SONSTIGE_PERSON"
                                                 rst.Fields("Personennr").Value = PERSONENNR
-                                                PERSONENNR_Person = "SONSTIGE_PERSON"
+                                                HERKUNFT = "SONSTIGE_PERSON"
                                             Case "VERTRAG"
                                                 rst.Fields("VUNr").Value = VUNr
-                                                PERSONENNR_Person = "VERTRAG"
+                                                HERKUNFT = "VERTRAG"
                                                 PRIMARYKEY = rst.Fields("ID").Value
                                             Case "VERTRAGSPERSON"
                                                 rst.Fields("VUNr").Value = VUNr
@@ -171,52 +171,51 @@ Public Class frmStart
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
                                                 rst.Fields("VID").Value = PRIMARYKEY
                                                 VOID = rst.Fields("VOID").Value
-                                                PERSONENNR_Person = "VERS_OBJEKT"
+                                                HERKUNFT = "VERS_OBJEKT"
                                             Case "VERS_PERSON"
                                                 rst.Fields("VUNr").Value = VUNr
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
-                                                rst.Fields("ObjLfnr").Value = Element_Nr
+                                                rst.Fields("ObjLfnr").Value = OBJLFNR
                                                 rst.Fields("VID").Value = PRIMARYKEY
                                             Case "VERS_SACHE"
                                                 rst.Fields("VUNr").Value = VUNr
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
-                                                rst.Fields("ObjLfnr").Value = Element_Nr
+                                                rst.Fields("ObjLfnr").Value = OBJLFNR
                                                 rst.Fields("VID").Value = PRIMARYKEY
                                                 'SACHEID abholen und verwenden
                                                 SacheID = rst.Fields("SacheID").Value
                                             Case "VERS_KFZ"
                                                 rst.Fields("VUNr").Value = VUNr
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
-                                                rst.Fields("ObjLfnr").Value = Element_Nr
+                                                rst.Fields("ObjLfnr").Value = OBJLFNR
                                                 rst.Fields("VID").Value = PRIMARYKEY
                                             Case "SCHADEN"
                                                 rst.Fields("VUNr").Value = VUNr
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
-                                                RID = rst.Fields("SchID").Value
-                                                PERSONENNR_Person = "SCHADEN"
+                                                SCHID = rst.Fields("SchID").Value
+                                                HERKUNFT = "SCHADEN"
                                             Case "EL-KFZ-Kennzeichen"
                                                 rst.Fields("VUNr").Value = VUNr
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
-                                                RID = RID
                                             Case "SCHADEN_BETEILIGTER"
                                                 'PK
                                                 rst.Fields("VUNr").Value = VUNr
-                                                rst.Fields("SchID").Value = RID
+                                                rst.Fields("SchID").Value = SCHID
                                                 rst.Fields("Schadennr").Value = SCHADENNR
-                                                SCHID = rst.Fields("SchBID").Value
+                                                SCHBID = rst.Fields("SchBID").Value
                                             Case "GESCHAEDIGTES_OBJEKT"
                                                 rst.Fields("VUNr").Value = VUNr
                                                 rst.Fields("Schadennr").Value = SCHADENNR
                                                 'PK
-                                                rst.Fields("SchID").Value = RID
+                                                rst.Fields("SchID").Value = SCHID
                                                 rst.Fields("BetLfnr").Value = BETLFNR
                                                 ' Ohne PK
-                                                rst.Fields("SchBID").Value = SCHID
+                                                rst.Fields("SchBID").Value = SCHBID
                                             Case "ZAHLUNG"
                                                 rst.Fields("VUNr").Value = VUNr
                                                 rst.Fields("Schadennr").Value = SCHADENNR
                                                 rst.Fields("BetLfnr").Value = BETLFNR
-                                                rst.Fields("SchBID").Value = SCHID
+                                                rst.Fields("SchBID").Value = SCHBID
                                             Case "PROVISION"
                                                 rst.Fields("VUNr").Value = VUNr
                                             Case "SPARTE"
@@ -224,27 +223,27 @@ Public Class frmStart
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
                                                 rst.Fields("VID").Value = PRIMARYKEY
                                                 SpID = rst.Fields("SID").Value
-                                                PERSONENNR_Person = "SPARTE"
+                                                HERKUNFT = "SPARTE"
                                             Case "RISIKO"
                                                 rst.Fields("VUNr").Value = VUNr
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
                                                 rst.Fields("VID").Value = PRIMARYKEY
-                                                rst.Fields("SpartenCd").Value = ELEMENTE_Name
-                                                rst.Fields("SpartenErweiterung").Value = SchlID
+                                                rst.Fields("SpartenCd").Value = SPARTENCD
+                                                rst.Fields("SpartenErweiterung").Value = SPARTENERWEITERUNG
                                                 rst.Fields("SID").Value = SpID
-                                                rst.Fields("ObjLfnr").Value = Element_Nr
+                                                rst.Fields("ObjLfnr").Value = OBJLFNR
                                                 RisID = rst.Fields("RID").Value
-                                                PERSONENNR_Person = "RISIKO"
+                                                HERKUNFT = "RISIKO"
                                             Case "LOESCHANSTOSS"
                                                 rst.Fields("VUNr").Value = VUNr
                                             Case "MAHNUNG"
                                                 MAID = rst.Fields("IDMAHNUNG").Value
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
-                                                PERSONENNR_Person = "MAHNUNG"
+                                                HERKUNFT = "MAHNUNG"
                                             Case "VERTRAGSFONDS"
                                                 VFID = rst.Fields("IDVERTRAGSFONDS").Value
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
-                                                PERSONENNR_Person = "VERTRAGSFONDS"
+                                                HERKUNFT = "VERTRAGSFONDS"
                                             Case "PORTFOLIO"
                                                 rst.Fields("IDVERTRAGSFONDS").Value = VFID
                                             Case "FONDS"
@@ -258,7 +257,7 @@ Public Class frmStart
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
                                                 rst.Fields("VID").Value = PRIMARYKEY
                                                 rst.Fields("RID").Value = RisID
-                                                rst.Fields("SchID").Value = RID
+                                                rst.Fields("SchID").Value = SCHID
                                                 rst.Fields("SID").Value = SpID
                                                 rst.Fields("VOID").Value = VOID
                                                 rst.Fields("Element_Name").Value = Element_Name
@@ -266,7 +265,7 @@ Public Class frmStart
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
                                                 rst.Fields("VID").Value = PRIMARYKEY
                                                 rst.Fields("RID").Value = RisID
-                                                rst.Fields("SchID").Value = RID
+                                                rst.Fields("SchID").Value = SCHID
                                                 rst.Fields("SID").Value = SpID
                                                 rst.Fields("VOID").Value = VOID
                                                 rst.Fields("Element_Name").Value = Element_Name
@@ -274,11 +273,11 @@ Public Class frmStart
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
                                                 rst.Fields("VID").Value = PRIMARYKEY
                                                 rst.Fields("RID").Value = RisID
-                                                rst.Fields("SchID").Value = RID
+                                                rst.Fields("SchID").Value = SCHID
                                                 rst.Fields("SID").Value = SpID
                                                 rst.Fields("VOID").Value = VOID
                                                 rst.Fields("Element_Name").Value = Element_Name
-                                                PERSONENNR_Person = "EL-Objekt"
+                                                HERKUNFT = "EL-Objekt"
                                             Case "EL-Bezugsberechtigung"
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
                                                 rst.Fields("VID").Value = PRIMARYKEY
@@ -290,7 +289,7 @@ Public Class frmStart
                                                 rst.Fields("Personennr").Value = PERSONENNR
                                                 rst.Fields("VID").Value = PRIMARYKEY
                                                 rst.Fields("RID").Value = RisID
-                                                rst.Fields("SchID").Value = RID
+                                                rst.Fields("SchID").Value = SCHID
                                                 rst.Fields("SID").Value = SpID
                                                 rst.Fields("VOID").Value = VOID
                                                 rst.Fields("Element_Name").Value = Element_Name
@@ -299,7 +298,7 @@ Public Class frmStart
                                                 rst.Fields("Personennr").Value = PERSONENNR
                                                 rst.Fields("VID").Value = PRIMARYKEY
                                                 rst.Fields("RID").Value = RisID
-                                                rst.Fields("SchID").Value = RID
+                                                rst.Fields("SchID").Value = SCHID
                                                 rst.Fields("SID").Value = SpID
                                                 rst.Fields("VOID").Value = VOID
                                                 rst.Fields("Element_Name").Value = Element_Name
@@ -348,7 +347,7 @@ Public Class frmStart
                                             Case "EL-Polizzennummer"
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
                                                 rst.Fields("VID").Value = PRIMARYKEY
-                                                rst.Fields("SchID").Value = RID
+                                                rst.Fields("SchID").Value = SCHID
                                                 rst.Fields("Element_Name").Value = Element_Name
                                             Case "EL-Praemienfreistellung"
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
@@ -383,7 +382,7 @@ Public Class frmStart
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
                                                 rst.Fields("VID").Value = PRIMARYKEY
                                                 rst.Fields("RID").Value = RisID
-                                                rst.Fields("SchID").Value = RID
+                                                rst.Fields("SchID").Value = SCHID
                                                 rst.Fields("SID").Value = SpID
                                                 rst.Fields("VOID").Value = VOID
                                                 rst.Fields("MID").Value = MAID
@@ -402,13 +401,13 @@ Public Class frmStart
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
                                                 rst.Fields("SacheID").Value = SacheID
                                                 rst.Fields("Element_Name").Value = Element_Name
-                                                PERSONENNR_Person = "EL-Objektdaten"
+                                                HERKUNFT = "EL-Objektdaten"
                                             Case "EL-Flaeche"
                                                 rst.Fields("Polizzennr").Value = POLIZZENNR
                                                 rst.Fields("SacheID").Value = SacheID
                                                 rst.Fields("Element_Name").Value = Element_Name
                                         End Select
-                                        If fctLeft(Element_Name, 2) = "EL" Then rst.Fields("Herkunft").Value = PERSONENNR_Person
+                                        If fctLeft(Element_Name, 2) = "EL" Then rst.Fields("Herkunft").Value = HERKUNFT
                                         Neu = True
                                     End If
                                     If Element_Name = "EL-Flaeche" And r.Name = "Nummer" Then
