@@ -74,12 +74,12 @@ Public Class Vertragssuche
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         If Vertragsliste.CurrentRow Is Nothing Then Exit Sub
-        Dim frmKunde As New vertrag
-        frmKunde.MdiParent = Haupt
+        Dim frmVertrag As New vertrag
+        frmVertrag.MdiParent = Haupt
 
         VSuche = CLng(Vertragsliste.CurrentRow.Cells(1).Value.ToString)
         PolSuche = Vertragsliste.CurrentRow.Cells(2).Value.ToString
 
-        frmKunde.Show()
+        frmVertrag.Show()
     End Sub
 End Class

@@ -132,19 +132,19 @@ Public Class Kundenhaupt
 
     Private Sub VertragDetail_Click(sender As Object, e As EventArgs) Handles VertragDetail.Click
         Dim frm As New vertrag
-        ' With no row selected, CurrentRow is Nothing. The error jumps to L1 and is shown in a
+        ' With no row selected, CurrentRow is Nothing. The error jumps to OnError and is shown in a
         ' message box, and the detail form is not shown.
-        On Error GoTo L1
+        On Error GoTo OnError
         frm.MdiParent = Haupt
         ' Cells(1) is ID and Cells(2) is Polizzennr, by the column order of the SELECT in
         ' DatagridDatenquelleV.
         VSuche = Verträge.CurrentRow.Cells(1).Value.ToString()
         PolSuche = Verträge.CurrentRow.Cells(2).Value.ToString()
         frm.Show()
-L0:
+Ende:
         Exit Sub
-L1:
+OnError:
         MsgBox(Err.Number & " " & Err.Description)
-        Resume L0
+        Resume Ende
     End Sub
 End Class

@@ -308,184 +308,184 @@ Public Class vertrag
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 
-        Dim X As New FormVElement 'Form declarieren
+        Dim frm As New FormVElement 'Form declarieren
 
         ' An error anywhere below, such as a grid with no current row, shows its number and text
         ' and leaves without opening the window. ElementQuelle is set before the cell is read, so
         ' it keeps the new value even then.
-        On Error GoTo L1
+        On Error GoTo OnError
 
         ElementQuelle = "Person"
 
-        X.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
+        frm.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
 
         ' A DBNull cell turns into an empty string here.
         PSuche = Person.CurrentRow.Cells(0).Value.ToString  ' element aufrufen
 
-        X.Show() 'Formmm anzeigen 
+        frm.Show() 'Formmm anzeigen 
 
-L0:
+Ende:
         Exit Sub
-L1:
-        MsgBox(Err.Number & " " & Err.Description) : Resume L0
+OnError:
+        MsgBox(Err.Number & " " & Err.Description) : Resume Ende
 
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Dim X As New FormVElement 'Form declarieren
+        Dim frm As New FormVElement 'Form declarieren
 
-        On Error GoTo L1
+        On Error GoTo OnError
 
         ElementQuelle = "Vertrag"
 
-        X.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
+        frm.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
 
         ESuche = ID.Text  ' element aufrufen
 
-        X.Show() 'Formmm anzeigen 
+        frm.Show() 'Formmm anzeigen 
 
-L0:
+Ende:
         Exit Sub
-L1:
-        MsgBox(Err.Number & " " & Err.Description) : Resume L0
+OnError:
+        MsgBox(Err.Number & " " & Err.Description) : Resume Ende
 
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        Dim X As New FormVElement 'Form declarieren
+        Dim frm As New FormVElement 'Form declarieren
 
-        On Error GoTo L1
+        On Error GoTo OnError
 
         ElementQuelle = "Objekt"
 
-        X.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
+        frm.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
 
         ESuche = VObjekt.CurrentRow.Cells(6).Value.ToString  ' element aufrufen
 
-        X.Show() 'Formmm anzeigen 
+        frm.Show() 'Formmm anzeigen 
 
-L0:
+Ende:
         Exit Sub
-L1:
-        MsgBox(Err.Number & " " & Err.Description) : Resume L0
+OnError:
+        MsgBox(Err.Number & " " & Err.Description) : Resume Ende
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        Dim X As New FormVElement 'Form declarieren
+        Dim frm As New FormVElement 'Form declarieren
 
-        On Error GoTo L1
+        On Error GoTo OnError
 
         ElementQuelle = "Sparte"
 
-        X.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
+        frm.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
 
         ' Same cell as Button9; only ElementQuelle differs.
         ESuche = VSparten.CurrentRow.Cells(13).Value.ToString  ' element aufrufen
 
-        X.Show() 'Formmm anzeigen 
-L0:
+        frm.Show() 'Formmm anzeigen 
+Ende:
         Exit Sub
-L1:
-        MsgBox(Err.Number & " " & Err.Description) : Resume L0
+OnError:
+        MsgBox(Err.Number & " " & Err.Description) : Resume Ende
     End Sub
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
-        Dim X As New FormVElement 'Form declarieren
+        Dim frm As New FormVElement 'Form declarieren
 
-        On Error GoTo L1
+        On Error GoTo OnError
 
         ElementQuelle = "Schaden"
 
-        X.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
+        frm.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
 
         SchSuche = Schäden.CurrentRow.Cells(19).Value.ToString  ' element aufrufen
 
-        X.Show() 'Formmm anzeigen 
+        frm.Show() 'Formmm anzeigen 
 
-L0:
+Ende:
         Exit Sub
-L1:
-        MsgBox(Err.Number & " " & Err.Description) : Resume L0
+OnError:
+        MsgBox(Err.Number & " " & Err.Description) : Resume Ende
     End Sub
 
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
-        Dim X As New Schaden_Beteiligter 'Form declarieren
+        Dim frm As New Schaden_Beteiligter 'Form declarieren
 
-        On Error GoTo L1
+        On Error GoTo OnError
 
         ElementQuelle = "SCHADEN_BETEILIGTER"
 
-        X.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
+        frm.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
 
         ' Same cell as Button5, but this opens Schaden_Beteiligter.
         SchSuche = Schäden.CurrentRow.Cells(19).Value.ToString  ' element aufrufen
 
-        X.Show() 'Formmm anzeigen 
+        frm.Show() 'Formmm anzeigen 
 
-L0:
+Ende:
         Exit Sub
-L1:
-        MsgBox(Err.Number & " " & Err.Description) : Resume L0
+OnError:
+        MsgBox(Err.Number & " " & Err.Description) : Resume Ende
     End Sub
 
     Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
 
-        Dim X As New FormVElement 'Form declarieren
+        Dim frm As New FormVElement 'Form declarieren
 
-        On Error GoTo L1
+        On Error GoTo OnError
 
         ElementQuelle = "Mahnung"
 
-        X.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
+        frm.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
 
         ESuche = VMahnung.CurrentRow.Cells(0).Value.ToString  ' element aufrufen
 
-        X.Show() 'Formmm anzeigen 
+        frm.Show() 'Formmm anzeigen 
 
-L0:
+Ende:
         Exit Sub
-L1:
-        MsgBox(Err.Number & " " & Err.Description) : Resume L0
+OnError:
+        MsgBox(Err.Number & " " & Err.Description) : Resume Ende
     End Sub
 
 
     Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
 
-        Dim X As New FormVElement 'Form declarieren
+        Dim frm As New FormVElement 'Form declarieren
 
-        On Error GoTo L1
+        On Error GoTo OnError
 
         ElementQuelle = "Risiko"
 
-        X.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
+        frm.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
 
         ESuche = VSparten.CurrentRow.Cells(13).Value.ToString  ' element aufrufen
 
-        X.Show() 'Formmm anzeigen 
+        frm.Show() 'Formmm anzeigen 
 
-L0:
+Ende:
         Exit Sub
-L1:
-        MsgBox(Err.Number & " " & Err.Description) : Resume L0
+OnError:
+        MsgBox(Err.Number & " " & Err.Description) : Resume Ende
     End Sub
 
 
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
-        Dim X As New FormVElement 'Form declarieren
+        Dim frm As New FormVElement 'Form declarieren
 
-        On Error GoTo L1
+        On Error GoTo OnError
 
         ElementQuelle = "Sache"
 
-        X.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
+        frm.MdiParent = Haupt 'Bestimmen, dass es ins Mdi Formm regeristriert wird.
 
         ESuche = VSache.CurrentRow.Cells(12).Value.ToString  ' element aufrufen
 
-        X.Show() 'Formmm anzeigen 
+        frm.Show() 'Formmm anzeigen 
 
-L0:
+Ende:
         Exit Sub
-L1:
-        MsgBox(Err.Number & " " & Err.Description) : Resume L0
+OnError:
+        MsgBox(Err.Number & " " & Err.Description) : Resume Ende
     End Sub
 End Class
