@@ -200,31 +200,31 @@ Public Class FormVElement
 
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        Dim tb As New FormVElement
+        Dim frm As New FormVElement
 
 
         ' Any error, such as no current row in the grid, shows its number and description and
         ' leaves the handler.
-        On Error GoTo e_Neu
+        On Error GoTo OnError
 
         ' The new window reads ElementQuelle and ESuche in its Load, which runs on Show, so both
-        ' must be set before tb.Show().
+        ' must be set before frm.Show().
         ElementQuelle = "RisikoElemente"
 
-        tb.MdiParent = Haupt
+        frm.MdiParent = Haupt
 
         ' Column 9 is the tenth field of the "Risiko" query, B.RID, which the new window's
         ' "RisikoElemente" case filters on. Changing that column list shifts this index.
         ESuche = Element.CurrentRow.Cells(9).Value.ToString
 
-        tb.Show()
+        frm.Show()
 
-e_Ende:
+Ende:
         Exit Sub
 
-e_Neu:
+OnError:
         MsgBox(Err.Number & " " & Err.Description)
-        Resume e_Ende
+        Resume Ende
 
 
     End Sub

@@ -113,7 +113,7 @@ Public Class Kundenhaupt
 
     End Sub
 
-    Private Sub such2__RowHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles such2.RowHeaderMouseClick, such2.CellMouseClick
+    Private Sub such2_RowHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles such2.RowHeaderMouseClick, such2.CellMouseClick
         ' Cells(2) is Personennr only because DatagridDatenquelleK selects Familienname, Vorname,
         ' Personennr in that order. Changing that SELECT shifts this index. Mono raises no
         ' RowHeaderMouseClick, so a click on a cell of the row does the same; row -1 is the header.
