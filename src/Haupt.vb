@@ -161,7 +161,7 @@ Partial Public Class Haupt
     Private Sub DatenquelleLaden()
         ' Opening the writer here empties datenpfad.txt before the user has chosen a file.
         Dim objstreamwriter As New StreamWriter(Application.StartupPath & "\datenpfad.txt")
-        Dim STR As String
+        Dim Datei As String
         MsgBox("Achtung, sie haben keinen gültigen Pfad zur Datenquelle angegeben, klicken sie auf OK um nach der Datenquelle zu suchen!", MsgBoxStyle.Critical)
         With OpenFileDialog1
             .Filter = "Access Datenbanken (*.mdb)|*.mdb"
@@ -170,14 +170,14 @@ Partial Public Class Haupt
 
             .ShowDialog()
 
-            STR = .FileName
+            Datei = .FileName
         End With
 
         ' The designer presets FileName to "OpenFileDialog1", so if that text is still there the
         ' user cancelled the dialog without picking a file.
-        If STR <> "OpenFileDialog1" Then
-            DBPfad = STR
-            objstreamwriter.Write(STR)
+        If Datei <> "OpenFileDialog1" Then
+            DBPfad = Datei
+            objstreamwriter.Write(Datei)
             objstreamwriter.Close()
         Else
             objstreamwriter.Close()
